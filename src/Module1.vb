@@ -5,8 +5,6 @@ Module Module1
     Public SerialNumber As String = ""
 
     Sub Main()
-        Dim tmpStr As String = Nothing
-
         If checkRegKey() = True Then
         Else
             FormDALLETIALicense.ShowDialog()
